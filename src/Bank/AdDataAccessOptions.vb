@@ -1,0 +1,4 @@
+Namespace Pelravia.Bank
+    Public Class AdDataAccessOptions
+    End Class
+End Namespace

@@ -1,0 +1,3 @@
+Public Class UserControls_TradeFinanceMenu
+    Inherits System.Web.UI.UserControl
+End Class
