@@ -37,8 +37,8 @@ Public Class TradeFinanceView
     End Sub
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
-            ' Data is bound only on the first request; on postbacks the outstanding grid's rows
-            ' come from view state, not from a new call.
+            ' Data is bound on the first request and on a page change of the outstanding grid; on
+            ' other postbacks its rows come from view state, not from a new call.
             If Not Page.IsPostBack Then
                 LoadOutstandingAmount()
                 ' The field is typed as the generated control class, so it is cast to reach
@@ -92,6 +92,15 @@ Public Class TradeFinanceView
         uxOutstandingGrid.DataSource = dataset
         uxOutstandingGrid.DataBind()
 
+    End Sub
+
+    Protected Sub uxOutstandingGrid_PageIndexChanging(sender As Object, e As GridViewPageEventArgs) Handles uxOutstandingGrid.PageIndexChanging
+        Try
+            uxOutstandingGrid.PageIndex = e.NewPageIndex
+            LoadOutstandingAmount()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+        End Try
     End Sub
 
     Protected Sub uxLCTaskGrid_SelectedIndexChanged(sender As Object, e As EventArgs) Handles uxLCTaskGrid.SelectedIndexChanged

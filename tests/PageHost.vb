@@ -24,10 +24,10 @@ Public Class PageHost
         Return writer.ToString()
     End Function
 
-    ''' <summary>The page with the session values that the HelpDesk's other pages set.</summary>
-    Public Function WithSession(ByVal accountId As String, ByVal orgElementId As String, ByRef isImport As Boolean) As String
+    ''' <summary>The page with the session values that the HelpDesk's other pages set; given a form, its postback.</summary>
+    Public Function WithSession(ByVal accountId As String, ByVal orgElementId As String, ByRef isImport As Boolean, Optional ByVal form As String = Nothing) As String
         Dim writer As New StringWriter
-        Dim context As New HttpContext(New SimpleWorkerRequest("TradeFinanceView.aspx", "", writer))
+        Dim context As New HttpContext(If(form Is Nothing, New SimpleWorkerRequest("TradeFinanceView.aspx", "", writer), New PostbackRequest(form, writer)))
         Dim items As New SessionStateItemCollection()
         items("HelpDesk_AccountId") = accountId
         items("HelpDesk_SelectedAccountOrgElementId") = orgElementId
@@ -40,6 +40,31 @@ Public Class PageHost
         isImport = CType(page.Master.FindControl("CPH_HelpDesk").FindControl("TradeFinanceGrid"), UserControls_TradeFinanceGrid).IsImport
         Return writer.ToString()
     End Function
+
+    Private Class PostbackRequest
+        Inherits SimpleWorkerRequest
+
+        Private ReadOnly Body As Byte()
+
+        Public Sub New(ByVal form As String, ByVal writer As TextWriter)
+            MyBase.New("TradeFinanceView.aspx", "", writer)
+            Body = Text.Encoding.ASCII.GetBytes(form)
+        End Sub
+
+        Public Overrides Function GetHttpVerbName() As String
+            Return "POST"
+        End Function
+
+        Public Overrides Function GetKnownRequestHeader(ByVal index As Integer) As String
+            If index = HeaderContentType Then Return "application/x-www-form-urlencoded"
+            If index = HeaderContentLength Then Return Body.Length.ToString()
+            Return MyBase.GetKnownRequestHeader(index)
+        End Function
+
+        Public Overrides Function GetPreloadedEntityBody() As Byte()
+            Return Body
+        End Function
+    End Class
 
     Private Class PipelineRequest
         Inherits SimpleWorkerRequest

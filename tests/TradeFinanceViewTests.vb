@@ -21,6 +21,11 @@ Public Class TradeFinanceViewTests
         Assert.DoesNotContain("1000.00", html)
         Assert.DoesNotContain("Export LC", html)
         Assert.True(isImport)
+        ' The eleventh sum is on the grid's second page, reached by a postback of its pager link.
+        Dim field = Function(name As String) HttpUtility.UrlEncode(Text.RegularExpressions.Regex.Match(html, "id=""" & name & """ value=""([^""]*)""").Groups(1).Value)
+        Dim page2 As String = Host.WithSession("7", "3", isImport, "__EVENTTARGET=ctl00%24CPH_HelpDesk%24uxOutstandingGrid&__EVENTARGUMENT=Page%242&__VIEWSTATE=" & field("__VIEWSTATE") & "&__EVENTVALIDATION=" & field("__EVENTVALIDATION"))
+        Assert.Contains("<td align=""left"">Guarantee</td><td align=""left"">C9</td><td align=""left"">9.00</td>", page2)
+        Assert.DoesNotContain("30.75", page2)
     End Sub
 
     <Fact>
