@@ -41,9 +41,7 @@ Public Class TradeFinanceView
             ' other postbacks its rows come from view state, not from a new call.
             If Not Page.IsPostBack Then
                 LoadOutstandingAmount()
-                ' The field is typed as the generated control class, so it is cast to reach
-                ' IsImport.
-                CType(TradeFinanceGrid, UserControls_TradeFinanceGrid).IsImport = True
+                TradeFinanceGrid.IsImport = True
             End If
         Catch ex As Exception
             ' Any load failure is caught here, so the page still renders with unbound grids.
