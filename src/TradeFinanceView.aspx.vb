@@ -1,4 +1,3 @@
-Imports System.Text
 Imports System.Web.UI.WebControls
 Imports MelleLio.WsHelpDesk.Proxy
 Imports Pelravia.Bank
@@ -51,12 +50,9 @@ Public Class TradeFinanceView
 
     Private Sub LoadOngoingTasks()
 
-        Dim access As New AdDataAccessOptions
-        Dim parameters As New Generic.Dictionary(Of String, Object)
-        Dim dataset As New DataSet
+        Dim dataset As DataSet
 
         Dim oHelpDesk As RequestClient
-        Dim sQueryString As New StringBuilder
 
         oHelpDesk = New RequestClient()
 
@@ -72,12 +68,9 @@ Public Class TradeFinanceView
     ''' CInt turns a missing session value into 0, and a non-numeric one throws.
     ''' </summary>
     Private Sub LoadOutstandingAmount()
-        Dim access As New AdDataAccessOptions
-        Dim parameters As New Generic.Dictionary(Of String, Object)
-        Dim dataset As New DataSet
+        Dim dataset As DataSet
 
         Dim oHelpDesk As RequestClient
-        Dim sQueryString As New StringBuilder
 
         oHelpDesk = New RequestClient()
 

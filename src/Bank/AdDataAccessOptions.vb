@@ -1,4 +1,0 @@
-Namespace Pelravia.Bank
-    Public Class AdDataAccessOptions
-    End Class
-End Namespace
